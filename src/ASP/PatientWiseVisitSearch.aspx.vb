@@ -14,6 +14,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Public Class op_patientwisevisitsearch_aspx
         Inherits Global.OP_PatientWiseVisitSearch
+        Implements System.Web.SessionState.IRequiresSessionState
 
         ''' <summary>
         ''' These three are shared by every instance in the application domain. The string resource
