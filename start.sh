@@ -9,6 +9,8 @@ SITE_PORT=${SITE_PORT:-8080}
 FASTCGI_PORT=${FASTCGI_PORT:-9000}
 PG_PORT=${PG_PORT:-5433}
 RUN_DIR=${RUN_DIR:-$PWD/.run}
+# The cluster lies outside the work tree, where the postgres user can reach it.
+PG_DIR=${PG_DIR:-/tmp/patient-visit-search-pg}
 SITE_DIR=$PWD/src
 PG_BIN=$(ls -d /usr/lib/postgresql/*/bin | sort -V | tail -n 1)
 
@@ -20,7 +22,7 @@ as_postgres() {
 stop() {
     [ -f "$RUN_DIR/nginx.pid" ] && kill "$(cat "$RUN_DIR/nginx.pid")" 2>/dev/null || true
     [ -f "$RUN_DIR/fastcgi.pid" ] && kill "$(cat "$RUN_DIR/fastcgi.pid")" 2>/dev/null || true
-    [ -f "$RUN_DIR/pg/postmaster.pid" ] && as_postgres "$PG_BIN/pg_ctl" -D "$RUN_DIR/pg" -m fast stop >/dev/null || true
+    [ -f "$PG_DIR/postmaster.pid" ] && as_postgres "$PG_BIN/pg_ctl" -D "$PG_DIR" -m fast stop >/dev/null || true
     rm -f "$RUN_DIR/nginx.pid" "$RUN_DIR/fastcgi.pid"
 }
 
@@ -33,11 +35,11 @@ dotnet build stubs/SignIn/SignIn.vbproj -nologo -v:q
 
 # A new cluster each start, loaded with the schema and the sample data.
 mkdir -p "$RUN_DIR"
-rm -rf "$RUN_DIR/pg"
-mkdir "$RUN_DIR/pg"
-[ "$(id -u)" = 0 ] && chown postgres "$RUN_DIR/pg"
-as_postgres "$PG_BIN/initdb" -D "$RUN_DIR/pg" -U postgres -A trust >/dev/null
-as_postgres "$PG_BIN/pg_ctl" -D "$RUN_DIR/pg" -l "$RUN_DIR/pg/server.log" -w \
+rm -rf "$PG_DIR"
+mkdir "$PG_DIR"
+[ "$(id -u)" = 0 ] && chown postgres "$PG_DIR"
+as_postgres "$PG_BIN/initdb" -D "$PG_DIR" -U postgres -A trust >/dev/null
+as_postgres "$PG_BIN/pg_ctl" -D "$PG_DIR" -l "$PG_DIR/server.log" -w \
     -o "-c listen_addresses=127.0.0.1 -c port=$PG_PORT -c unix_socket_directories=''" start >/dev/null
 psql -q -h 127.0.0.1 -p "$PG_PORT" -U postgres -c "CREATE DATABASE opvisit"
 psql -q -h 127.0.0.1 -p "$PG_PORT" -U postgres -d opvisit -v ON_ERROR_STOP=1 -f db/schema.sql -f db/sample-data.sql
