@@ -1,6 +1,4 @@
 Imports System.Data
-Imports System.Data.SqlClient
-Imports System.Security.Cryptography
 Imports System.Globalization
 
 Imports Cylaza.Mediware.CAS.Domain
@@ -10,11 +8,8 @@ Partial Public Class OP_PatientWiseVisitSearch
     Inherits System.Web.UI.Page
     Dim _genFun As New GenFunction()
     Dim _registrationBLL As New RegistrationBLL()
-    Private mhcode As String = ""
     Dim _dt As New DataTable
     Dim dt As New DataTable
-    Dim frmval As DateTime
-    Dim toval As DateTime
 
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -31,8 +26,7 @@ Partial Public Class OP_PatientWiseVisitSearch
             txtpatientNo.Focus()
             lblregdt.Visible = False
             Dim _billingBLL As BillingBLL = New BillingBLL
-            Dim dtBillType As DataTable = New DataTable()
-            dtBillType = _billingBLL.GetAssameBillType(Session("HoCode"))
+            Dim dtBillType As DataTable = _billingBLL.GetAssameBillType(Session("HoCode"))
             If dtBillType.Rows.Count > 0 Then
                 ' Appending "" turns a DBNull setting into an empty string.
                 hdnDigitalBill.Value = dtBillType.Rows(0)("MHC_DIGITALBILL") & ""
@@ -43,13 +37,10 @@ Partial Public Class OP_PatientWiseVisitSearch
     End Sub
     Public Sub GetData()
         Dim frmdt As New DateTime
-        Dim genfun As New GenFunction
         Dim todt As New DateTime
-        Dim _patient As Dictionary(Of String, String)
         Dim fromdate As String = txtfrom.Text()
         Dim value As String
         Dim todate As String = txtto.Text()
-        _patient = New Dictionary(Of String, String)
         If txtpatientNo.Text.Trim.Length > 0 Then
             Dim _patientbll As New PatientBLL()
             ' From here on, the converted number is the one used for the lookup and shown in the
@@ -93,7 +84,7 @@ Partial Public Class OP_PatientWiseVisitSearch
             If dt.Rows.Count > 0 Then
                 ' Patient details are read only when the range has visits; otherwise every label
                 ' is cleared below.
-                _dt = _registrationBLL.GetpatientDetails(value.ToString)
+                _dt = _registrationBLL.GetpatientDetails(value)
                 If _dt.Rows.Count > 0 Then
                     ' The box is overwritten with PT_NO as stored on the record.
                     txtpatientNo.Text = _dt.Rows(0)("PT_NO").ToString
@@ -147,7 +138,7 @@ Partial Public Class OP_PatientWiseVisitSearch
                 rptvisit.DataBind()
             Else
 
-                genfun.RunScript(Me, "ShowError('Warning','No records found');", False)
+                _genFun.RunScript(Me, "ShowError('Warning','No records found');", False)
                 rptvisit.DataSource = Nothing
                 rptvisit.DataBind()
                 lblgender.InnerText = ""
