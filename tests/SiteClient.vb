@@ -14,7 +14,7 @@ Public Class SiteClient
     Public Property Html As String
     Public Property Url As Uri
 
-    Public Function Open(path As String, Optional body As String = Nothing) As String
+    Public Sub Open(path As String, Optional body As String = Nothing)
         Dim request As HttpWebRequest = DirectCast(WebRequest.Create(BaseUrl & path), HttpWebRequest)
         request.CookieContainer = _cookies
         If body IsNot Nothing Then
@@ -30,8 +30,7 @@ Public Class SiteClient
                 Html = reader.ReadToEnd()
             End Using
         End Using
-        Return Html
-    End Function
+    End Sub
 
     ''' <summary>Signs in with the hospital code and lands on the page.</summary>
     Public Sub SignIn(hospitalCode As String)
@@ -41,7 +40,7 @@ Public Class SiteClient
     ''' <summary>
     ''' Posts the page's form with its fields as rendered, changed by the name and value pairs.
     ''' </summary>
-    Public Function PostBack(ParamArray nameValuePairs() As String) As String
+    Public Sub PostBack(ParamArray nameValuePairs() As String)
         Dim fields As New Dictionary(Of String, String)
         For Each input As Match In Regex.Matches(Html, "<input [^>]*>")
             Dim type As String = Attribute(input.Value, "type")
@@ -52,13 +51,13 @@ Public Class SiteClient
         For index As Integer = 0 To nameValuePairs.Length - 2 Step 2
             fields(nameValuePairs(index)) = nameValuePairs(index + 1)
         Next
-        Return Open(PagePath, String.Join("&", fields.Select(Function(field) Uri.EscapeDataString(field.Key) & "=" & Uri.EscapeDataString(field.Value))))
-    End Function
+        Open(PagePath, String.Join("&", fields.Select(Function(field) Uri.EscapeDataString(field.Key) & "=" & Uri.EscapeDataString(field.Value))))
+    End Sub
 
     ''' <summary>Searches as the Show button does.</summary>
-    Public Function Search(patientNo As String, fromDate As String, toDate As String) As String
-        Return PostBack("txtpatientNo", patientNo, "txtfrom", fromDate, "txtto", toDate, "butsearch", "Show [Alt+H]")
-    End Function
+    Public Sub Search(patientNo As String, fromDate As String, toDate As String)
+        PostBack("txtpatientNo", patientNo, "txtfrom", fromDate, "txtto", toDate, "butsearch", "Show [Alt+H]")
+    End Sub
 
     Private Shared Function Attribute(tag As String, name As String) As String
         Dim found As Match = Regex.Match(tag, "\s" & name & "=""([^""]*)""")
